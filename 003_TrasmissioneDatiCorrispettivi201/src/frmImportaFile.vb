@@ -1,0 +1,13 @@
+Public Class frmImportaFile
+
+    Private Sub cmdAnnulla_Click(sender As Object, e As EventArgs)
+
+
+    End Sub
+
+    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinklblCSV.LinkClicked
+        ' Passes the CSV help page to ApriLink; the XML route hides this link.
+        ApriLink("https://www.zallafen.it/prodotti/trasmissionedaticorrispettivi/filecsv.aspx")
+    End Sub
+
+End Class
