@@ -3,9 +3,9 @@ Module basGestioneErrore
         Try
             Dim Msg As String
 
-            ' Chr$(13) separates the lines of the popup. The release number is read from the
+            ' Chr(13) separates the lines of the popup. The release number is read from the
             ' registry and defaults to 1.0.0.
-            Msg = "Programma: TDC 2019 " + Chr$(13) + "Rel.: " + GetSetting("TDC2019", "Costanti", "Rel", "1.0.0") + Chr$(13) + "GestioneErrore: " + Dadove + Chr$(13) + "Errore: " & Numero & ", " & Descrizione & ""
+            Msg = "Programma: TDC 2019 " + Chr(13) + "Rel.: " + GetSetting("TDC2019", "Costanti", "Rel", "1.0.0") + Chr(13) + "GestioneErrore: " + Dadove + Chr(13) + "Errore: " & Numero & ", " & Descrizione & ""
 
             ' The log is written before the popup, so a failure writing the log skips the detailed
             ' popup and shows only the generic one.

@@ -55,10 +55,10 @@ Public Class clsFIleFattureXml
             Dim strTesta6 As String = ""
             Dim strTesta7 As String = ""
 
-            strTesta1 = "<?xml version=" & Chr$(34) & "1.0" & Chr$(34) & " encoding=" & Chr$(34) & "UTF-8" & Chr$(34) & "?>"
+            strTesta1 = "<?xml version=" & Chr(34) & "1.0" & Chr(34) & " encoding=" & Chr(34) & "UTF-8" & Chr(34) & "?>"
             strTesta2 = ""
 
-            strTesta3 = "<ns2:DatiFattura versione=" & Chr$(34) & "DAT20" & Chr$(34) & " xmlns:ns2=" & Chr$(34) & "http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v2.0" & Chr$(34) & ">"
+            strTesta3 = "<ns2:DatiFattura versione=" & Chr(34) & "DAT20" & Chr(34) & " xmlns:ns2=" & Chr(34) & "http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v2.0" & Chr(34) & ">"
             strTesta4 = "</ns2:DatiFattura>"
 
             ' strTesta5 to strTesta7 are empty, so only blank lines sit inside the root.

@@ -347,7 +347,7 @@ errlabel:
                 End If
 
 
-            Case "cmdAbout"
+            Case "cmdInformazioniSu"
                 Dim frmAb As New frmAbout
                 frmAb.ShowDialog()
 
