@@ -125,7 +125,12 @@ Module basGenerale
     ''' </summary>
     Public Sub ApriLink(ByVal Indirizzo As String)
         Try
-            Process.Start(Indirizzo)
+            ' Fuori da Windows il browser predefinito si apre con xdg-open
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start("xdg-open", Indirizzo)
+            Else
+                Process.Start(Indirizzo)
+            End If
         Catch ex As Exception
             GestioneERRORE(0, ex.Message, "ApriLink", False)
         End Try
