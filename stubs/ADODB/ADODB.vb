@@ -206,12 +206,11 @@ Public Class Command
     Public ReadOnly Property Parameters As New Parameters
 
     Public Function CreateParameter(ByVal Name As String, ByVal Type As DataTypeEnum, ByVal Direction As ParameterDirectionEnum, ByVal Size As Integer, ByVal Value As Object) As Parameter
-        Return New Parameter With {.Name = Name, .Value = Value}
+        Return New Parameter With {.Value = Value}
     End Function
 End Class
 
 Public Class Parameter
-    Public Property Name As String
     Public Property Value As Object
 End Class
 

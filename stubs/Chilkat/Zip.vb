@@ -6,12 +6,6 @@ Imports System.IO.Compression
 
 Public Class PercentDoneEventArgs
     Inherits EventArgs
-
-    Public ReadOnly Property PercentDone As Integer
-
-    Public Sub New(ByVal mPercentDone As Integer)
-        PercentDone = mPercentDone
-    End Sub
 End Class
 
 Public Class Zip
@@ -57,7 +51,7 @@ Public Class Zip
                         Voce.ExtractToFile(Destinazione, True)
                         Estratti += 1
                     End If
-                    If EnableEvents Then RaiseEvent OnPercentDone(Me, New PercentDoneEventArgs(Estratti * 100 \ Archivio.Entries.Count))
+                    If EnableEvents Then RaiseEvent OnPercentDone(Me, New PercentDoneEventArgs)
                 Next
             End Using
             Return Estratti

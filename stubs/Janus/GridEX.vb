@@ -106,12 +106,6 @@ Namespace GridEX
 
     Public Class RowActionEventArgs
         Inherits EventArgs
-
-        Public ReadOnly Property Row As GridEXRow
-
-        Public Sub New(ByVal mRow As GridEXRow)
-            Row = mRow
-        End Sub
     End Class
 
     Public Class GridEX
@@ -236,7 +230,7 @@ Namespace GridEX
 
         Protected Overrides Sub OnCellDoubleClick(ByVal e As DataGridViewCellEventArgs)
             MyBase.OnCellDoubleClick(e)
-            If e.RowIndex >= 0 Then RaiseEvent RowDoubleClick(Me, New RowActionEventArgs(GetRow(e.RowIndex)))
+            If e.RowIndex >= 0 Then RaiseEvent RowDoubleClick(Me, New RowActionEventArgs)
         End Sub
 
         ' Il tasto destro seleziona la riga su cui si apre il menu contestuale
