@@ -87,6 +87,13 @@ Public Class ProveElenco
         Dim Invio As frmInvioTelematico = Aperta(Of frmInvioTelematico)()
         Assert.Equal(1, Invio.grdDaInviare.RecordCount)
 
+        Using R As New Risponditore(Path.Combine(Cartella, "manca", "invio.xml"), "Yes")
+            Invio.cmdCreaFile.PerformClick()
+            Assert.DoesNotContain(R.Messaggi, Function(m) m.Contains("La comunicazione risulta inviata"))
+        End Using
+        Assert.Equal(False, Valore("SELECT INVIATO AS V FROM FRONTESPIZIO WHERE IDCOMUNICAZIONE=?", 1))
+        Assert.Equal(1, Invio.grdDaInviare.RecordCount)
+
         Using R As New Risponditore(Path.Combine(Cartella, "invio.xml"))
             Invio.cmdCreaFile.PerformClick()
             Assert.Contains("La comunicazione risulta inviata", R.Messaggi.Single())

@@ -42,15 +42,17 @@ Public Class frmInvioTelematico
     End Sub
 
     ''' <summary>
-    ''' Scrive il file DTE della comunicazione (il suo numero fa da ProgressivoInvio) e la segna
-    ''' come inviata.
+    ''' Scrive il file DTE della comunicazione (il suo numero fa da ProgressivoInvio) e, se il file
+    ''' è stato scritto, la segna come inviata.
     ''' </summary>
     Private Sub CreaFileXml(ByVal ID As Long, ByVal Periodo As String, ByVal NomeFile As String)
         Try
             Dim FileXml As New clsFilexmlFatture.clsFIleFattureXml
+            If File.Exists(NomeFile) Then File.Delete(NomeFile)
             FileXml.InizializzaDLL(Base.ConnectionString, CodiceAz, Mid(Base.ConnectionString, Len("Data Source=") + 1), CartellaLocale, Application.StartupPath, Strings.Left(Periodo, 4))
             FileXml.CreaFile(ID, NomeFile)
             FileXml.CreaFileFattureXMLDTE(ID, ID)
+            If Not File.Exists(NomeFile) Then Exit Sub
 
             Dim Cmd As New ADODB.Command
             Cmd.ActiveConnection = Base
