@@ -137,19 +137,20 @@ Public Class ProveModello
     End Sub
 
     <Fact>
-    Public Sub StampaElencoMostraLAnteprimaDeiRighi()
+    Public Sub StampaElencoMostraLAnteprimaEStampaIRighi()
         Comunicazione(1, "2019 - Luglio", False, "03/07/2019;100;22;22;", "04/07/2019;50;0;0;N2")
         Dim F As frmModello = Apri(1, "2019 - Luglio")
         Comando(F, "Stampa Elenco")
 
         Dim Anteprima As frmPrintPreview = Aperta(Of frmPrintPreview)()
-        Dim Documento As GridEXPrintDocument = CType(Anteprima.Document, GridEXPrintDocument)
-        Assert.Equal("Corrispettivi periodo:2019 - Luglio", Documento.PageHeaderCenter)
+        Dim Documento As GridEXPrintDocument = CType(Anteprima.ppcAnteprima.Document, GridEXPrintDocument)
         Assert.True(Documento.DefaultPageSettings.Landscape)
-        Dim Pagine As New Drawing.Printing.PreviewPrintController
-        Documento.PrintController = Pagine
-        Documento.Print()
-        Assert.Single(Pagine.GetPreviewPageInfo())
+        Documento.PrinterSettings.PrintToFile = True
+        Documento.PrinterSettings.PrintFileName = Path.Combine(Cartella, "elenco.ps")
+        Anteprima.cmdStampa.PerformClick()
+        Dim Testo As New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=txtwrite -sOutputFile=- " & Documento.PrinterSettings.PrintFileName) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim Stampato As String = Process.Start(Testo).StandardOutput.ReadToEnd()
+        Assert.Matches("Corrispettivi periodo:2019 - Luglio\s+Nr. rigo\s+Giorno.*\s+1\s+03/07/2019\s+100,00\s+22,00\s+22,00.*\s+2\s+04/07/2019\s+50,00\s+0,00\s+0,00\s+N2", Stampato)
     End Sub
 
     <Fact>

@@ -268,11 +268,17 @@ Namespace GridEX
 
         Protected Overrides Sub OnPrintPage(ByVal e As PrintPageEventArgs)
             MyBase.OnPrintPage(e)
-            Dim Area As Rectangle = e.MarginBounds
+            ' Sulla stampante Mono (libgdiplus) scrive il testo in punti qualunque sia PageUnit: si lavora in punti
+            Dim Scala As Single = 1
+            If Not PrintController.IsPreview Then
+                e.Graphics.PageUnit = GraphicsUnit.Point
+                Scala = 0.72F
+            End If
+            Dim Area As New RectangleF(e.MarginBounds.X * Scala, e.MarginBounds.Y * Scala, e.MarginBounds.Width * Scala, e.MarginBounds.Height * Scala)
             Dim Carattere As Font = GridEX.Font
             Dim Grassetto As New Font(Carattere, FontStyle.Bold)
             Dim Centrato As New StringFormat With {.Alignment = StringAlignment.Center}
-            Dim Altezza As Single = Carattere.GetHeight(e.Graphics) + 4
+            Dim Altezza As Single = Carattere.GetHeight(e.Graphics) + 4 * Scala
             e.Graphics.DrawString(PageHeaderCenter, Grassetto, Brushes.Black, New RectangleF(Area.Left, Area.Top - Altezza * 2, Area.Width, Altezza), Centrato)
             e.Graphics.DrawString(PageFooterCenter, Carattere, Brushes.Black, New RectangleF(Area.Left, Area.Bottom + Altezza, Area.Width, Altezza), Centrato)
 
@@ -296,7 +302,7 @@ Namespace GridEX
             e.HasMorePages = RigaCorrente < GridEX.Rows.Count
         End Sub
 
-        Private Shared Sub StampaRiga(ByVal g As Graphics, ByVal Colonne As List(Of DataGridViewColumn), ByVal Totale As Single, ByVal Area As Rectangle, ByVal Y As Single, ByVal Carattere As Font, ByVal Testo As Func(Of DataGridViewColumn, String))
+        Private Shared Sub StampaRiga(ByVal g As Graphics, ByVal Colonne As List(Of DataGridViewColumn), ByVal Totale As Single, ByVal Area As RectangleF, ByVal Y As Single, ByVal Carattere As Font, ByVal Testo As Func(Of DataGridViewColumn, String))
             Dim X As Single = Area.Left
             For Each Colonna As DataGridViewColumn In Colonne
                 Dim Larghezza As Single = Area.Width * Colonna.FillWeight / Totale
