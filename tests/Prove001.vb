@@ -18,6 +18,13 @@ Public Class Prove001
         Assert.Equal({"100.00|22.00|22.00", "50.50|0.00|0.00|N2"}, Giorni(0).<DatiRiepilogo>.Select(Function(r) String.Join("|", r.Descendants().Where(Function(e) Not e.HasElements).Select(Function(e) e.Value))))
         Assert.Equal("2.78|0.50|22.00", String.Join("|", Giorni(1)...<DatiRiepilogo>.Descendants().Where(Function(e) Not e.HasElements).Select(Function(e) e.Value)))
         Assert.DoesNotContain(Doc.Root.Descendants(), Function(e) Not e.HasElements AndAlso e.Value = "")
+
+        Base.Execute("UPDATE CORRISPETTIVO SET Imposta=NULL WHERE NRigoGiorno=2")
+        Using R As New Risponditore()
+            NuovoFile("nullo.xml", 8).CreaFileFattureXMLDTE(8, 1)
+            Assert.Contains("GestioneErrore: CreaCorpoTDE", R.Messaggi.Single())
+        End Using
+        Assert.False(File.Exists(Path.Combine(Cartella, "nullo.xml")))
     End Sub
 
     <Fact>

@@ -35,7 +35,7 @@ Module basCreaXMLFile
             GestioneErroreNet(0, ex.Message, "CreaIntestazione", False)
         End Try
     End Sub
-    Public Sub CreaCorpo12DTE(ByVal Nrprogressivo As Long, ByVal IDCOMUNICAZIONE As Long)
+    Public Function CreaCorpo12DTE(ByVal Nrprogressivo As Long, ByVal IDCOMUNICAZIONE As Long) As Boolean
         Try
 
             Dim DTE As XmlNode
@@ -82,7 +82,9 @@ Module basCreaXMLFile
                 IdFiscaleIVA.AppendChild(Elemento1)
 
                 Elemento1 = docXMLFatture.CreateElement("IdCodice")
-                Elemento1.InnerText = rsa("IdFiscaleIVA_IdCodice").Value
+                If Not IsDBNull(rsa("IdFiscaleIVA_IdCodice").Value) Then
+                    Elemento1.InnerText = rsa("IdFiscaleIVA_IdCodice").Value
+                End If
 
                 IdFiscaleIVA.AppendChild(Elemento1)
 
@@ -160,8 +162,8 @@ Module basCreaXMLFile
 
                     Nodo3 = docXMLFatture.CreateNode("element", "DatiRiepilogo", "")
                     Elemento1 = docXMLFatture.CreateElement("ImponibileImporto")
-                    ' A null amount makes CDec throw. The catch then logs it, and the nodes
-                    ' appended so far stay in the document.
+                    ' A null amount makes CDec throw. The catch then logs it and returns False,
+                    ' so the caller saves no file.
                     Elemento1.InnerText = FormattaNr(CDec(RSD("Imponibile").Value))
                     Nodo3.AppendChild(Elemento1)
 
@@ -202,12 +204,14 @@ Module basCreaXMLFile
             Loop
             rsa.Close()
             rsa = Nothing
+            Return True
 
         Catch ex As Exception
             ' The log tag is CreaCorpoTDE, so search the log file under that string.
             GestioneErroreNet(0, ex.Message, "CreaCorpoTDE", False)
+            Return False
         End Try
-    End Sub
+    End Function
     ''' <summary>
     ''' There is no Try here, so an error propagates to CreaFileAnnullamento and the file is not
     ''' saved.

@@ -13,8 +13,8 @@ Public Class clsFIleFattureXml
     ''' </summary>
     Public Sub InizializzaDLL(ByVal mBaseConnStr As String, ByVal mCodAnaAzienda As String, ByVal mCartellaDtb As String, ByVal mPathAlllegati As String, ByVal mCartellaProgramma As String, ByVal mANNOMDELLO As String)
         Try
-            ' Connection errors are swallowed so the settings below are still stored. Later
-            ' queries then fail on the closed connection.
+            ' A connection error is logged and shown, and the settings below are still stored.
+            ' Later queries then fail on the closed connection.
             Try
                 Base = Nothing
                 Base = New ADODB.Connection
@@ -25,7 +25,8 @@ Public Class clsFIleFattureXml
                 Base.CursorLocation = ADODB.CursorLocationEnum.adUseServer
 
             Catch ex As Exception
-
+                PathAlllegati = mPathAlllegati
+                GestioneErroreNet(0, ex.Message, "InizializzaDLL", False)
             End Try
             CodAnaAzienda = mCodAnaAzienda
             BaseConnStr = mBaseConnStr
@@ -79,7 +80,8 @@ Public Class clsFIleFattureXml
     End Sub
     ''' <summary>
     ''' Header before body because the body appends to the node the header sets. Cleanup runs before
-    ''' saving. Both builders swallow their own errors, so a partial document is still saved.
+    ''' saving. Both builders log their own errors; when the body fails the file is deleted, so no
+    ''' partial document is left.
     ''' </summary>
     Public Sub CreaFileFattureXMLDTE(ByVal NrProgressivo As Long, ByVal IDCOMUNCAZIONE As Long)
         Try
@@ -93,7 +95,10 @@ Public Class clsFIleFattureXml
 
 
             CreaIntestazione12DTE(NrProgressivo, IDCOMUNCAZIONE)
-            CreaCorpo12DTE(NrProgressivo, IDCOMUNCAZIONE)
+            If Not CreaCorpo12DTE(NrProgressivo, IDCOMUNCAZIONE) Then
+                File.Delete(NomeFileXml)
+                Exit Sub
+            End If
 
 
             CancellaNodiVuoti()
