@@ -64,11 +64,13 @@ Public Class ProveElenco
         L.cmdNuova.PerformClick()
         Dim F As frmModello = Aperta(Of frmModello)()
         F.AggiungiRigoDaEsterno(#7/2/2019#, 100, 22, 22, "", False)
+        Assert.Equal("Salvo le modifiche?", Comando(F, "Crea file XML", "Cancel").Messaggi.Single())
         Assert.Equal("Salvo le modifiche?", Comando(F, "Torna alla scelta comunicazioni.", "Cancel").Messaggi.Single())
         Assert.True(F.Visible)
 
         Comando(F, "Torna alla scelta comunicazioni.", "No")
         Assert.True(F.IsDisposed)
+        Assert.Null(Aperta(Of frmInvioTelematico)())
         Assert.True(L.Visible)
         Assert.Equal(0, L.grdComunicazioni.RecordCount)
 

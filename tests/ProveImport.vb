@@ -21,11 +21,11 @@ Public Class ProveImport
     <Fact>
     Public Sub UnFileConUnAltraPartitaIvaNonImportaNulla()
         Comunicazione(1, "2019 - Luglio", False, "01/07/2019;100;22;22;")
-        NuovoFile("dte.xml", 1).CreaFileFattureXMLDTE(1, 1)
+        NuovoFile("dte.XML", 1).CreaFileFattureXMLDTE(1, 1)
         Riga("AZIENDE", "CodiceAz", "002", "IdFiscaleIVA_IdPaese", "IT", "IdFiscaleIVA_IdCodice", "99999999999")
         CodiceAz = "002"
         Dim F As frmModello = Apri(0, "2019 - Luglio")
-        Dim R As Risponditore = Comando(F, ImportaXml, Path.Combine(Cartella, "dte.xml"))
+        Dim R As Risponditore = Comando(F, ImportaXml, Path.Combine(Cartella, "dte.XML"))
 
         Assert.StartsWith("La partita iva 01234567890 presente nel file è diversa", R.Messaggi(0))
         Assert.Equal("Import terminato con errori", R.Messaggi(1))

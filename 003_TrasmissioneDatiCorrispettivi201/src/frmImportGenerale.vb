@@ -9,6 +9,7 @@ Public Class frmImportGenerale
         form.LinklblCSV.Visible = False
         form.lblImportaXML.Visible = True
         form.ShowDialog()
+        form.Dispose()
 
     End Sub
 
@@ -19,5 +20,6 @@ Public Class frmImportGenerale
         form.LinklblCSV.Visible = True
         form.lblImportaXML.Visible = False
         form.ShowDialog()
+        form.Dispose()
     End Sub
 End Class

@@ -409,6 +409,7 @@ err:
                     Case MsgBoxResult.Yes
                         If Not ControllaDati() Then
                             e.Cancel = True
+                            InviaFile = False
                         Else
                             Salva()
                             If InviaFile Then
@@ -425,6 +426,7 @@ err:
 
                     Case MsgBoxResult.Cancel
                         e.Cancel = True
+                        InviaFile = False
                     Case Else
                         If InviaFile Then
                             Dim F As New frmInvioTelematico()
@@ -969,6 +971,7 @@ errlabel:
                 Err.Number = 0
                 ImportaFileXmlCorrispettivi = False
         End Select
+        If FileLetto IsNot Nothing Then FileLetto.Close()
 
     End Function
 
@@ -995,9 +998,9 @@ errlabel:
                 Dim ControlloAziende As Boolean = False
 
 
-                ' The comparison is case-sensitive. Any name not ending exactly in .xml goes
-                ' through the zip branch.
-                If System.IO.Path.GetExtension(OpenFileDialog1.FileName) = ".xml" Then
+                ' The comparison ignores case. Any name not ending in .xml goes through the zip
+                ' branch.
+                If LCase(System.IO.Path.GetExtension(OpenFileDialog1.FileName)) = ".xml" Then
                     IsOk = ImportaFileXmlCorrispettivi(OpenFileDialog1.FileName)
                 Else
 
@@ -1021,7 +1024,7 @@ errlabel:
                         s = System.IO.Directory.GetFiles(CartellaAppoggio)
                         frmA.Pbar.Maximum = s.Count + 2
                         For i = 0 To s.Count - 1
-                            If System.IO.Path.GetExtension(s(i)) = ".xml" Then System.IO.File.Delete(s(i))
+                            If LCase(System.IO.Path.GetExtension(s(i))) = ".xml" Then System.IO.File.Delete(s(i))
                             Try
                                 frmA.Pbar.Value = frmA.Pbar.Value + 1
                                 frmA.Pbar.Refresh()
@@ -1076,7 +1079,7 @@ errlabel:
 
 
                     For j = 0 To s.Count - 1
-                        If System.IO.Path.GetExtension(s(j)) = ".xml" Then
+                        If LCase(System.IO.Path.GetExtension(s(j))) = ".xml" Then
                             ' A failing file marks the import as having errors but does not stop
                             ' the remaining files.
                             If ImportaFileXmlCorrispettivi(s(j)) = False Then
