@@ -5,7 +5,6 @@ Imports System.Xml
 Module basCreaXMLFile
     Dim Elemento1 As XmlNode
     Dim NodoPadre As XmlNode
-    Dim DTE As XmlNode
 
     ''' <summary>
     ''' Must run before CreaCorpo12DTE and CreaRettifica, because it sets the module-level NodoPadre
@@ -135,7 +134,7 @@ Module basCreaXMLFile
                 Nodo2.AppendChild(Elemento1)
 
                 Elemento1 = docXMLFatture.CreateElement("Data")
-                Elemento1.InnerText = FormattaData((rsa("GIORNO").Value))
+                Elemento1.InnerText = FormattaData(rsa("GIORNO").Value)
                 Nodo2.AppendChild(Elemento1)
 
                 Elemento1 = docXMLFatture.CreateElement("Numero")
@@ -302,9 +301,6 @@ Module basCreaXMLFile
         Dim nodo3 As XmlNode
 
         nodo3 = docXMLFatture.CreateNode("element", "Rettifica", "")
-
-        Dim rs As Recordset
-        rs = New Recordset
 
         ' This needs NodoPadre to be set by an earlier call. Index 1 is the root's second child,
         ' which after the header and body builders is DTE. There is no Try, so a missing node

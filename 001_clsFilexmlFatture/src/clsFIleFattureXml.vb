@@ -49,7 +49,6 @@ Public Class clsFIleFattureXml
         Try
             Dim strContenuto As String = ""
             Dim strTesta1 As String = ""
-            Dim strTesta2 As String = ""
             Dim strTesta3 As String = ""
             Dim strTesta4 As String = ""
             Dim strTesta5 As String = ""
@@ -57,7 +56,6 @@ Public Class clsFIleFattureXml
             Dim strTesta7 As String = ""
 
             strTesta1 = "<?xml version=" & Chr(34) & "1.0" & Chr(34) & " encoding=" & Chr(34) & "UTF-8" & Chr(34) & "?>"
-            strTesta2 = ""
 
             strTesta3 = "<ns2:DatiFattura versione=" & Chr(34) & "DAT20" & Chr(34) & " xmlns:ns2=" & Chr(34) & "http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v2.0" & Chr(34) & ">"
             strTesta4 = "</ns2:DatiFattura>"
@@ -85,10 +83,6 @@ Public Class clsFIleFattureXml
     ''' </summary>
     Public Sub CreaFileFattureXMLDTE(ByVal NrProgressivo As Long, ByVal IDCOMUNCAZIONE As Long)
         Try
-
-            Dim rs1 As New Recordset
-
-            Dim StrCod As String = ""
             '**************************************************************
             '**********        CREAZIONE XML        *******************************
             '**************************************************************
