@@ -5,7 +5,7 @@ Public Class frmImportaFile
 
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinklblCSV.LinkClicked
+    Private Sub LinklblCSV_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinklblCSV.LinkClicked
         ' Passes the CSV help page to ApriLink; the XML route hides this link.
         ApriLink("https://www.zallafen.it/prodotti/trasmissionedaticorrispettivi/filecsv.aspx")
     End Sub

@@ -179,8 +179,6 @@ errlabel:
     Private Sub Salva()
         On Error GoTo errlabel
 
-        Dim DaModifica As Boolean = False
-
         Cursor.Current = Cursors.WaitCursor
         Me.Enabled = False
         stbModello.Panels("lblPresenzaDiErrori").Visible = False
@@ -570,7 +568,7 @@ errlabel:
 
         NRigoGiornoLibero = 1
 
-And_Here:
+Ricomincia:
         ' Restarts the scan after every increment, so the result is the lowest number not yet used
         ' for that day, whatever the row order. If the day holds 1 and 3 the result is 2; if it
         ' holds 1 and 2 the result is 3.
@@ -579,7 +577,7 @@ And_Here:
                 If r.Cells("Giorno").Value = Giorno Then
                     If NRigoGiornoLibero = r.Cells("NRigoGiorno").Value Then
                         NRigoGiornoLibero = NRigoGiornoLibero + 1
-                        GoTo And_Here
+                        GoTo Ricomincia
                     End If
                 End If
             End If
@@ -651,11 +649,11 @@ errlabel:
     Private Sub txtImponibile_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtImponibile.ButtonClick
         On Error GoTo errlabel
 
-        Dim esiste As Decimal = txtImponibile.Value
+        Dim Lordo As Decimal = txtImponibile.Value
         ' Splits a gross amount typed in Imponibile into net and tax. At 22%, 122.00 becomes
         ' 100.00 net and 22.00 tax. At rate 0 the whole amount stays net and the tax is 0.
-        txtImponibile.Value = Math.Round(esiste / ((txtAliquota.Value + 100) / 100), 2)
-        txtImposta.Value = Math.Round(esiste - txtImponibile.Value, 2)
+        txtImponibile.Value = Math.Round(Lordo / ((txtAliquota.Value + 100) / 100), 2)
+        txtImposta.Value = Math.Round(Lordo - txtImponibile.Value, 2)
 
         Exit Sub
 errlabel:
@@ -878,8 +876,6 @@ errlabel:
 
         Dim PartitaIva As String = xCedente.IdentificativiFiscali.IdFiscaleIVA.IdCodice
 
-
-        RsAzienda = New ADODB.Recordset
         Dim CmdAzienda As New ADODB.Command
         CmdAzienda.ActiveConnection = Base
         CmdAzienda.CommandText = "SELECT * FROM AZIENDE WHERE CodiceAz=? AND  IdFiscaleIVA_IdCodice=?"
@@ -936,11 +932,10 @@ errlabel:
                 ' empty.
                 If DatiIVA.Aliquota = 0 Then
                     If IsNothing(DatiRiepilogo.Natura) = False Then
-                        K_Natura = DatiRiepilogo.Natura.ToString
+                        K_Natura = DatiRiepilogo.Natura
                     End If
                 End If
 
-                ErrorePresente = False
                 ' Riep + 1 gives the checker a 1-based position of the summary inside the invoice.
                 ErrorePresente = ErroriControlloFormaleRighi(K_Importo, K_Imposta, K_Aliquota, K_Natura, Riep + 1)
                 AggiungiRigoDaEsterno(K_Giorno, K_Importo, K_Imposta, K_Aliquota, K_Natura, ErrorePresente)
